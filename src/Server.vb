@@ -77,22 +77,24 @@ Public Class Server
                 Dim sndata As NetworkStream = client.GetStream()
                 ' VB bounds are inclusive, so a ReceiveBufferSize of 8192 gives 8193 bytes.
                 Dim data(client.ReceiveBufferSize) As Byte
-                sndata.Read(data, 0, client.ReceiveBufferSize)
+                Dim count As Integer = sndata.Read(data, 0, client.ReceiveBufferSize)
+                ' Read returns 0 once the connection is closed or lost; DataError reports it.
+                If count = 0 Then Throw New IO.IOException("The client closed the connection.")
 
                 Dim rec As New eParams(AddressOf Me.recive)
                 e.Port = serverPort
                 If Enc = "Unicode" Then
-                    e.Message = Encoding.Unicode.GetString(data)
+                    e.Message = Encoding.Unicode.GetString(data, 0, count)
                 ElseIf Enc = "ASCII" Then
-                    e.Message = Encoding.ASCII.GetString(data)
+                    e.Message = Encoding.ASCII.GetString(data, 0, count)
                 ElseIf Enc = "UTF8" Then
-                    e.Message = Encoding.UTF8.GetString(data)
+                    e.Message = Encoding.UTF8.GetString(data, 0, count)
                 ElseIf Enc = "UTF32" Then
-                    e.Message = Encoding.UTF32.GetString(data)
+                    e.Message = Encoding.UTF32.GetString(data, 0, count)
                 ElseIf Enc = "UTF7" Then
-                    e.Message = Encoding.UTF7.GetString(data)
+                    e.Message = Encoding.UTF7.GetString(data, 0, count)
                 ElseIf Enc = "File" Then
-                    e.Message = Encoding.Unicode.GetString(data) 'Для Файлов
+                    e.Message = Encoding.Unicode.GetString(data, 0, count) 'Для Файлов
                 End If
                 Me.Invoke(rec, Me, e)
 
