@@ -147,8 +147,9 @@ Public Class Server
     End Sub
 
     Sub ServerStop()
-        serv.Stop()
+        ' Abort first: stopping the listener first lets Abort cut short the report of that stop.
         p1.Abort()
+        serv.Stop()
         stoped = True
     End Sub
 
