@@ -18,7 +18,7 @@ Public Class Form1
         ShowRunning(False)
     End Sub
 
-    ''' <summary>A Server starts only once: Start makes a new one, after Stop.</summary>
+    ''' <summary>Start is open while no Server runs (each Start makes a new one); Send and Stop while one does.</summary>
     Private Sub ShowRunning(running As Boolean)
         StartButton.Enabled = Not running
         StopButton.Enabled = running
