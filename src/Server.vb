@@ -150,6 +150,7 @@ Public Class Server
         ' Abort first: stopping the listener first lets Abort cut short the report of that stop.
         p1.Abort()
         serv.Stop()
+        If client IsNot Nothing Then client.Close()
         stoped = True
     End Sub
 
