@@ -23,7 +23,7 @@ Public Class Server
     ''' <summary>
     ''' A thread can be started only once, so ServerStart works once per Server.
     ''' </summary>
-    Dim p1 As New Threading.Thread(AddressOf Me.potok)
+    Dim listenThread As New Threading.Thread(AddressOf Me.Listen)
 
     Public Delegate Sub eParams(ByVal sender As Object, ByVal e As DataEventArgs)
 
@@ -60,11 +60,11 @@ Public Class Server
 
     'Пока не будет закрыт
     Sub ServerStart()
-        p1.Start()
+        listenThread.Start()
 
     End Sub
 
-    Sub potok()
+    Sub Listen()
         Try
             serv.Start()
             ' Blocks until the first client connects; no further clients are accepted.
@@ -74,10 +74,10 @@ Public Class Server
             ' Invoke runs the handler on the UI thread and waits for it to return.
             Me.Invoke(conect, Me, e)
             Do Until stoped
-                Dim sndata As NetworkStream = client.GetStream()
+                Dim stream As NetworkStream = client.GetStream()
                 ' VB bounds are inclusive, so a ReceiveBufferSize of 8192 gives 8193 bytes.
                 Dim data(client.ReceiveBufferSize) As Byte
-                Dim count As Integer = sndata.Read(data, 0, client.ReceiveBufferSize)
+                Dim count As Integer = stream.Read(data, 0, client.ReceiveBufferSize)
                 ' Read returns 0 once the connection is closed or lost; DataError reports it.
                 If count = 0 Then Throw New IO.IOException("The client closed the connection.")
 
@@ -118,7 +118,7 @@ Public Class Server
     ''' </summary>
     Sub Send(ByVal text As String)
         Try
-            Dim sndata As NetworkStream = client.GetStream()
+            Dim stream As NetworkStream = client.GetStream()
             Dim data() As Byte
 
             If Enc = "Unicode" Then
@@ -132,7 +132,7 @@ Public Class Server
             ElseIf Enc = "UTF7" Then
                 data = System.Text.Encoding.UTF7.GetBytes(text)
             End If
-            sndata.Write(data, 0, data.Length)
+            stream.Write(data, 0, data.Length)
 
 
         Catch ex As Exception
@@ -148,7 +148,7 @@ Public Class Server
 
     Sub ServerStop()
         ' Abort first: stopping the listener first lets Abort cut short the report of that stop.
-        p1.Abort()
+        listenThread.Abort()
         serv.Stop()
         If client IsNot Nothing Then client.Close()
         stoped = True
