@@ -69,10 +69,9 @@ Public Class Server
             serv.Start()
             ' Blocks until the first client connects; no further clients are accepted.
             client = serv.AcceptTcpClient
-            Dim conect As New eParams(AddressOf Me.conect)
             e.Port = serverPort
             ' Invoke runs the handler on the UI thread and waits for it to return.
-            Me.Invoke(conect, Me, e)
+            Me.Invoke(New eParams(AddressOf Me.conect), Me, e)
             Do Until stoped
                 Dim stream As NetworkStream = client.GetStream()
                 ' VB bounds are inclusive, so a ReceiveBufferSize of 8192 gives 8193 bytes.
@@ -81,7 +80,6 @@ Public Class Server
                 ' Read returns 0 once the connection is closed or lost; DataError reports it.
                 If count = 0 Then Throw New IO.IOException("The client closed the connection.")
 
-                Dim rec As New eParams(AddressOf Me.recive)
                 e.Port = serverPort
                 If Enc = "Unicode" Then
                     e.Message = Encoding.Unicode.GetString(data, 0, count)
@@ -96,15 +94,14 @@ Public Class Server
                 ElseIf Enc = "File" Then
                     e.Message = Encoding.Unicode.GetString(data, 0, count) 'Для Файлов
                 End If
-                Me.Invoke(rec, Me, e)
+                Me.Invoke(New eParams(AddressOf Me.recive), Me, e)
 
             Loop
         Catch ex As Exception
-            Dim error_ As New eParams(AddressOf Me.eror)
             e.ErrorMessage = ex.Message
             ' Invoke itself can fail, e.g. once the panel is disposed.
             Try
-                Me.Invoke(error_, Me, e)
+                Me.Invoke(New eParams(AddressOf Me.eror), Me, e)
             Catch ex1 As Exception
 
             End Try
@@ -136,10 +133,9 @@ Public Class Server
 
 
         Catch ex As Exception
-            Dim error_ As New eParams(AddressOf Me.eror)
             e.ErrorMessage = ex.Message
             Try
-                Me.Invoke(error_, Me, e)
+                Me.Invoke(New eParams(AddressOf Me.eror), Me, e)
             Catch ex1 As Exception
 
             End Try
